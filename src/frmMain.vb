@@ -80,19 +80,14 @@ Public Class frmMain
         Dim mintMinutes As Integer = 0
         Dim mintSeconds As Integer = 0
         Dim mintTimeOverHours As Integer
-        Dim mintTimeLeft As Integer = 0
-        Dim mintTimeOverMinutes As Integer = 0
         Dim strDisplayTime As String = ""
 
-        'Assign the passed parameter (mintTime) to a variable (mintTimeLeft) as it will changed several times during the process
-        mintTimeLeft = mintTime
-
         'Does the calculation to find out how many hours and converts to an integer
-        mintHours = CInt(mintTimeLeft \ 3600)
+        mintHours = mintTime \ 3600
         'Does the calculation to find out how much time is left over after we remove the number of hours in the number of seconds
-        mintTimeOverHours = mintTimeLeft Mod 3600
+        mintTimeOverHours = mintTime Mod 3600
         'Does the calculation to find out how many minutes and converts to an integer
-        mintMinutes = CInt(mintTimeOverHours \ 60)
+        mintMinutes = mintTimeOverHours \ 60
         'Does the calculation to find out how many seconds left after we remove the minutes
         mintSeconds = mintTimeOverHours Mod 60
         'Makes sure that the string (strDisplayTime) is empty before we start.
@@ -129,19 +124,14 @@ Public Class frmMain
         Dim mintMinutes As Integer = 0
         Dim mintSeconds As Integer = 0
         Dim mintTimeOverHours As Integer
-        Dim mintTimeLeft As Integer = 0
-        Dim mintTimeOverMinutes As Integer = 0
         Dim strDisplayTime As String = ""
 
-        'Assign the passed parameter (mintTime) to a variable (mintTimeLeft) as it will changed several times during the process
-        mintTimeLeft = mintTime
-
         'Does the calculation to find out how many hours and converts to an integer
-        mintHours = CInt(mintTimeLeft \ 3600)
+        mintHours = mintTime \ 3600
         'Does the calculation to find out how much time is left over after we remove the number of hours in the number of seconds
-        mintTimeOverHours = mintTimeLeft Mod 3600
+        mintTimeOverHours = mintTime Mod 3600
         'Does the calculation to find out how many minutes and converts to an integer
-        mintMinutes = CInt(mintTimeOverHours \ 60)
+        mintMinutes = mintTimeOverHours \ 60
         'Does the calculation to find out how many seconds left after we remove the minutes
         mintSeconds = mintTimeOverHours Mod 60
         'Makes sure that the string (strDisplayTime) is empty before we start.
