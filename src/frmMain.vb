@@ -3,7 +3,6 @@
 ''' advance only while the timer is ticking.
 ''' </summary>
 Public Class frmMain
-    Inherits System.Windows.Forms.Form
 
     Public Sub New()
         MyBase.New()
